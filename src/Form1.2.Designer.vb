@@ -1,0 +1,62 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblFormClose As System.Windows.Forms.Label
+    Friend WithEvents lblFormMinimize As System.Windows.Forms.Label
+    Friend WithEvents lblFormMaximize As System.Windows.Forms.Label
+    Friend WithEvents PanelTop As System.Windows.Forms.Panel
+    Friend WithEvents lblNewMess As FlatLabel
+    Friend WithEvents lblOpenFile As FlatLabel
+    Friend WithEvents FlatComboBoxLang As FlatComboBox
+    Friend WithEvents lblPrint As FlatLabel
+    Friend WithEvents PanelBottom As System.Windows.Forms.Panel
+    Friend WithEvents PanelLeft As System.Windows.Forms.Panel
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents PanelMain As System.Windows.Forms.Panel
+    Friend WithEvents PanelBanner As System.Windows.Forms.Panel
+    Friend WithEvents FlatProgressBar1 As FlatProgressBar
+    Friend WithEvents lblVoltageCaption As System.Windows.Forms.Label
+    Friend WithEvents lblVoltageValue As System.Windows.Forms.Label
+    Friend WithEvents lblEnergieProzent As System.Windows.Forms.Label
+    Friend WithEvents lblKapazitätProzent As System.Windows.Forms.Label
+    Friend WithEvents lblEnergieCaption As System.Windows.Forms.Label
+    Friend WithEvents lblEnergyValue As System.Windows.Forms.Label
+    Friend WithEvents lblKapazitätCaption As System.Windows.Forms.Label
+    Friend WithEvents lblKapazitätValue As System.Windows.Forms.Label
+    Friend WithEvents btnStart As FlatButton
+    Friend WithEvents lblEntladestrom As FlatLabel
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents txtAbschaltU As FlatTextBox
+    Friend WithEvents lblAkkuAbschaltU As FlatLabel
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents lblAkkuNennC As FlatLabel
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cboNennU As FlatComboBox
+    Friend WithEvents lblAkkuNennU As FlatLabel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cboAkkusystem As FlatComboBox
+    Friend WithEvents lblAkkuSystem As FlatLabel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cboComport As FlatComboBox
+    Friend WithEvents lblComPort As FlatLabel
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents rdb05C As FlatCheckBox
+    Friend WithEvents rdbMaximum As FlatCheckBox
+    Friend WithEvents rdb2C As FlatCheckBox
+    Friend WithEvents rdb1C As FlatCheckBox
+    Friend WithEvents lblOpenDeviceMangaer As FlatLabel
+    Friend WithEvents lblAh As FlatLabel
+    Friend WithEvents lblIstMah As FlatLabel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents txtNennC As System.Windows.Forms.TextBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents txtCurrent As System.Windows.Forms.TextBox
+    Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents FormSkin1 As FormSkin
+    Friend WithEvents SerialPort2 As System.IO.Ports.SerialPort
+    Friend WithEvents Chart1 As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents PanelChartOptions As System.Windows.Forms.Panel
+    Friend WithEvents lblZeitCaption As System.Windows.Forms.Label
+
+End Class
