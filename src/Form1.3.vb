@@ -606,7 +606,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub SetText_Result(ByVal text As String)
+    Private Sub SetText_Result(Optional ByVal text As String = "")
         If lblVoltageValue.InvokeRequired Then
             Dim d As New SetTextCallback(AddressOf SetText_Result)
             Me.Invoke(d, New Object() {text})

@@ -342,4 +342,29 @@ Partial Public Class Form1
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' The result page of the measurement on show, under the chart that Chart1.Printing draws at
+    ''' the top of the page: the name as title, the rated and measured values and the rating.
+    ''' </summary>
+    Private Sub pd_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        Dim m As Rectangle = e.MarginBounds
+        Dim y As Single = m.Top + m.Width * Chart1.Height / Chart1.Width + 20
+        Dim lines() As String = {
+            string8 & ": " & cboNennU.Text & "V / " & txtNennC.Text & " mAh",
+            string9 & ": " & lblKapazitätValue.Text & " mAh (" & lblKapazitätProzent.Text & ")",
+            string10 & ": " & lblEnergyValue.Text & " Wh (" & lblEnergieProzent.Text & ")",
+            string11 & ": " & lblzeitFormat.Text,
+            string12 & ": " & lblavgVoltageValue.Text,
+            string13 & ": " & FormatNumber(Get_StartVoltage(), 2) & "V",
+            string14 & ": " & If(RadioButton1.Checked, RadioButton1.Text, RadioButton2.Text),
+            string7 & ": " & lblResultText.Text}
+        Using titleFont As New Font("Segoe UI", 14, FontStyle.Bold), textFont As New Font("Segoe UI", 10)
+            e.Graphics.DrawString(txtName.Text, titleFont, Brushes.Black, m.Left, y)
+            For Each line As String In lines
+                y += 22
+                e.Graphics.DrawString(line, textFont, Brushes.Black, m.Left, y + 10)
+            Next
+        End Using
+    End Sub
 End Class
