@@ -14,38 +14,7 @@ Partial Public Class Form1
                 If txtNennC.Text <> "" Then
                     '½messung starten
                     'Initialisiere Werte
-                    sumVolt = 0
-                    dischargeCurrent = 0
-                    SumWattSec = 0
-                    avgVolt = 0
-                    intSek = 0
-                    intCount = 0
-                    curSekunde = 0
-                    Echo = ""
-                    myAL.Clear()
-
-                    lblVoltageValue.Tag = 0
-                    lblVoltageValue.Text = "0,00V"
-                    lblZeitValue.Text = "0"
-                    lblKapazitätValue.Text = "0"
-                    lblKapazitätProzent.Text = ""
-                    FlatProgressBar1.Value = 0
-                    lblCurrent.Text = lblCurrent.Tag & ": 0 mA"
-                    lblEnergieProzent.Text = ""
-                    lblEnergyValue.Text = "0"
-                    lblavgVoltageValue.Text = "0,00V"
-                    FlatProgressBar1.Value = 0
-                    FlatProgressBar1.Maximum = 100
-                    lblTempAkku.Text = ""
-                    lblVoltageCaption.Text = lblVoltageCaption.Tag
-                    lblVoltageCaption.Visible = True
-                    lblVoltageValue.Visible = True
-                    lblVoltageValue.ImageList = Nothing
-                    lblVoltageCaption.Text = lblVoltageCaption.Tag
-                    lblStartVoltage.Text = ""
-                    lblRiValue.Text = "0"
-                    lblResultText.Text = ""
-                    lblzeitFormat.Text = ""
+                    Reset_Values()
 
                     Dim strBuild As String
                     'User Eingabe checken
@@ -139,37 +108,7 @@ Partial Public Class Form1
             If blnMess = False Then
                 If txtNennC.Text <> "" Then
                     'Initialisiere Werte
-                    sumVolt = 0
-                    SumWattSec = 0
-                    avgVolt = 0
-                    intSek = 0
-                    intCount = 0
-                    curSekunde = 0
-                    Echo = ""
-                    myAL.Clear()
-
-                    lblVoltageValue.Tag = 0
-                    lblVoltageValue.Text = "0,00V"
-                    lblZeitValue.Text = "0"
-                    lblzeitFormat.Text = ""
-                    lblKapazitätValue.Text = "0"
-                    lblKapazitätProzent.Text = ""
-                    FlatProgressBar1.Value = 0
-                    lblCurrent.Text = lblCurrent.Tag & ": 0 mA"
-                    lblEnergieProzent.Text = ""
-                    lblEnergyValue.Text = "0"
-                    lblavgVoltageValue.Text = "0,00V"
-                    FlatProgressBar1.Value = 0
-                    FlatProgressBar1.Maximum = 100
-                    lblTempAkku.Text = ""
-                    lblVoltageCaption.Visible = True
-                    lblVoltageValue.Visible = True
-                    lblVoltageValue.ImageList = Nothing
-                    lblVoltageCaption.Text = lblVoltageCaption.Tag
-                    lblStartVoltage.Text = ""
-                    lblRiValue.Text = "0"
-                    lblResultText.Text = ""
-                    lblzeitFormat.Text = ""
+                    Reset_Values()
 
                     Dim strBuild As String
                     'User Eingabe checken
@@ -246,6 +185,44 @@ Partial Public Class Form1
             End If
         End If ' mess getyped
     End Sub 'btn.Click
+
+    ''' <summary>
+    ''' The values a new measurement starts from: sums, counters, the log and the shown values.
+    ''' </summary>
+    Private Sub Reset_Values()
+        sumVolt = 0
+        dischargeCurrent = 0
+        SumWattSec = 0
+        avgVolt = 0
+        intSek = 0
+        intCount = 0
+        curSekunde = 0
+        Echo = ""
+        myAL.Clear()
+
+        lblVoltageValue.Tag = 0
+        lblVoltageValue.Text = "0,00V"
+        lblZeitValue.Text = "0"
+        lblKapazitätValue.Text = "0"
+        lblKapazitätProzent.Text = ""
+        FlatProgressBar1.Value = 0
+        lblCurrent.Text = lblCurrent.Tag & ": 0 mA"
+        lblEnergieProzent.Text = ""
+        lblEnergyValue.Text = "0"
+        lblavgVoltageValue.Text = "0,00V"
+        FlatProgressBar1.Value = 0
+        FlatProgressBar1.Maximum = 100
+        lblTempAkku.Text = ""
+        lblVoltageCaption.Text = lblVoltageCaption.Tag
+        lblVoltageCaption.Visible = True
+        lblVoltageValue.Visible = True
+        lblVoltageValue.ImageList = Nothing
+        lblVoltageCaption.Text = lblVoltageCaption.Tag
+        lblStartVoltage.Text = ""
+        lblRiValue.Text = "0"
+        lblResultText.Text = ""
+        lblzeitFormat.Text = ""
+    End Sub
 
     Private Sub Start_AD60_Messung()
         Dim intBuild As String = dischargeCurrent,
@@ -413,6 +390,7 @@ Partial Public Class Form1
         Else
             Series1.Points.Add(New Double() {volt, sek})
             Series2.Points.Add(New Double() {curr, sek})
+            Series1b.Points.Add(New Double() {AbschaltVolt, sek})
         End If
     End Sub
 

@@ -26,6 +26,20 @@ Partial Public Class Form1
         SaveSetting(Application.ProductName, "SETUP", "chkGridLinesY2", chkGridLinesY2.Checked)
     End Sub
 
+    Private Sub FlatToggle1_CheckedChanged(ByVal sender As Object) Handles FlatToggle1.CheckedChanged
+        Series1b.Enabled = FlatToggle1.Checked
+        SaveSetting(Application.ProductName, "SETUP", "FlatToggle1", FlatToggle1.Checked)
+    End Sub
+
+    Private Sub FlatToggle2_CheckedChanged(ByVal sender As Object) Handles FlatToggle2.CheckedChanged
+        If FlatToggle2.Checked = True Then
+            Chart1.ChartAreas(0).AxisY2.Enabled = DataVisualization.Charting.AxisEnabled.True
+        Else
+            Chart1.ChartAreas(0).AxisY2.Enabled = DataVisualization.Charting.AxisEnabled.False
+        End If
+        SaveSetting(Application.ProductName, "SETUP", "FlatToggle2", FlatToggle2.Checked)
+    End Sub
+
     Private Sub chkMarkierung_CheckedChanged(ByVal sender As Object) Handles chkMarkierung.CheckedChanged
         Me.Chart1.ChartAreas(0).AxisY.MajorTickMark.Enabled = chkMarkierung.Checked
         Me.Chart1.ChartAreas(0).AxisY.MinorTickMark.Enabled = chkMarkierung.Checked
@@ -213,6 +227,11 @@ Partial Public Class Form1
 
     End Sub
 
+    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
+        ' Counts the seconds of the measurement; TimerStart waits for the third.
+        intSek += 1
+    End Sub
+
     Private Sub TimerAlive_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerAlive.Tick
         If SerialPort2.IsOpen Then
             ' Sends "!" on every tick while the port is open.
@@ -259,6 +278,61 @@ Partial Public Class Form1
 
     End Sub
 
+
+#Region "Toolbar"
+
+    Private Sub lblNewMess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblNewMess.Click
+        If blnMess Then Exit Sub
+        Reset_Values()
+        Load_Chart()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the log as it is, one line per frame: current;voltage;second;capacity;battery
+    ''' temperature;device temperature.
+    ''' </summary>
+    Private Sub lblSaveMessung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblSaveMessung.Click
+        Using dlg As New SaveFileDialog
+            dlg.Filter = "CSV|*.csv|*.*|*.*"
+            If dlg.ShowDialog() = DialogResult.OK Then
+                System.IO.File.WriteAllLines(dlg.FileName, myAL.Cast(Of String)())
+            End If
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Reads a saved log back into myAL, redraws the curves and shows the last line's values.
+    ''' </summary>
+    Private Sub lblOpenFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblOpenFile.Click
+        If blnMess Then Exit Sub
+        OpenFileDialog1.Title = lblOpenFile.Tag
+        OpenFileDialog1.Filter = "CSV|*.csv|*.*|*.*"
+        OpenFileDialog1.FileName = ""
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+
+        Reset_Values()
+        Load_Chart()
+        If IsNumeric(txtNennC.Text) Then NennC = CInt(txtNennC.Text)
+        Dim f() As String = Nothing
+        For Each line As String In System.IO.File.ReadAllLines(OpenFileDialog1.FileName)
+            f = line.Split(";"c)
+            If f.Length < 4 OrElse Not IsNumeric(f(1)) Then Continue For
+            myAL.Add(line)
+            Set_SeriesPoints(CDbl(f(1)) / 1000, CDbl(f(0)) / 1000, CLng(f(2)))
+        Next
+        If myAL.Count = 0 Then Exit Sub
+        f = myAL(myAL.Count - 1).Split(";"c)
+        curSekunde = CLng(f(2))
+        SetText_IstSpannung(CInt(f(1)))
+        SetText_IstStrom(CInt(f(0)))
+        SetText_IstKapazität(f(3))
+    End Sub
+
+    Private Sub lblSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblSetup.Click
+        PanelChartOptions.Visible = Not PanelChartOptions.Visible
+    End Sub
+
+#End Region
 
 #Region " DISPOSE "
 

@@ -157,7 +157,6 @@ Partial Class Form1
         Me.lblSetup.TabIndex = 10
         Me.lblSetup.Text = "           Einstellungen"
         Me.lblSetup.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.lblSetup.Visible = False
         '
         'lblSaveMessung
         '
