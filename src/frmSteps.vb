@@ -113,16 +113,16 @@ Public Class frmSteps
             ' second and its current cleared.
             If (Int(sStrom) / 1000 > iMaxPeak) And (Int(sStufe) > 1) Then
                 MsgBox("Sie können den Peakstrom in Höhe von " & iMaxPeak & "A für maximal eine Sekunde angeben!", MsgBoxStyle.Exclamation)
-                DataGridView1.Rows(currentRowIx).Cells(3).Value = ""
+                DataGridView1.Rows(currentRowIx).Cells(3).Value = DBNull.Value
                 DataGridView1.Rows(currentRowIx).Cells(2).Value = "1"
             ElseIf (Int(sStrom) / 1000 > iMaxDischargeCurrent) Then
                 MsgBox("Sie keinen höheren Entladestrom als " & iMaxDischargeCurrent & "A eingeben!", MsgBoxStyle.Exclamation)
-                DataGridView1.Rows(currentRowIx).Cells(3).Value = ""
+                DataGridView1.Rows(currentRowIx).Cells(3).Value = DBNull.Value
             Else
                 ' Too long a step exits before mAh and totals are updated.
                 If Int(sStufe) > 99999 Then
                     MsgBox("Die maximale Stufenlänge beträgt 99999 Sekunden!", MsgBoxStyle.Exclamation)
-                    DataGridView1.Rows(currentRowIx).Cells(2).Value = ""
+                    DataGridView1.Rows(currentRowIx).Cells(2).Value = DBNull.Value
                     Exit Sub
                 End If
                 ' mAh = mA / 3600 * s, e.g. 2000 mA for 1800 s gives 1000 mAh.
@@ -183,9 +183,10 @@ Public Class frmSteps
 
         ' A cancelled dialog leaves FileName empty, so nothing is written.
         If SaveFileDialog1.FileName <> "" Then
-            ' DataTable.WriteXml needs a table name.
+            ' DataTable.WriteXml needs a table name. The schema goes with the rows, so that loading
+            ' keeps every column, the empty idnr too, in its place.
             gTable.TableName = "MeasuringTemplate"
-            gTable.WriteXml(SaveFileDialog1.FileName)
+            gTable.WriteXml(SaveFileDialog1.FileName, XmlWriteMode.WriteSchema)
         End If
 
     End Sub

@@ -87,7 +87,11 @@ Friend Module Ui
 
     ''' <summary>A private field of the form, such as myAL or blnMess.</summary>
     Friend Function Field(ByVal o As Object, ByVal name As String) As Object
-        Return o.GetType().GetField(name, Flags).GetValue(o)
+        Dim t As Type = o.GetType()
+        Do While t.GetField(name, Flags) Is Nothing
+            t = t.BaseType
+        Loop
+        Return t.GetField(name, Flags).GetValue(o)
     End Function
 
     Friend Sub Choose(ByVal box As ComboBox, ByVal text As String)
