@@ -415,7 +415,7 @@ End Class
 ''' the body in BaseColor and a border.
 ''' </summary>
 Public Class FormSkin
-    Inherits ContainerControl
+    Inherits Control
 
     Public Property BaseColor As Color = Color.FromArgb(60, 70, 73)
     Public Property BorderColor As Color = Color.FromArgb(53, 58, 60)
@@ -446,7 +446,7 @@ Public Class FormSkin
 End Class
 
 Public Class FlatGroupBox
-    Inherits ContainerControl
+    Inherits Control
 
     Public Property BaseColor As Color = Color.FromArgb(60, 70, 73)
     Public Property ShowText As Boolean = True

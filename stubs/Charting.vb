@@ -174,7 +174,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         ''' <summary>Sets Minimum, Maximum and Step to round values that hold lo to hi.</summary>
         Friend Sub Scale(ByVal lo As Double, ByVal hi As Double)
-            If hi <= lo Then hi = lo + 1
+            If hi <= lo Then lo -= 1 : hi += 1
             Dim raw As Double = (hi - lo) / 5
             Dim mag As Double = Math.Pow(10, Math.Floor(Math.Log10(raw)))
             [Step] = mag * If(raw / mag > 5, 10, If(raw / mag > 2, 5, If(raw / mag > 1, 2, 1)))
@@ -219,10 +219,14 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             End Set
         End Property
 
-        ''' <summary>The chart fills the page's width at its screen proportions, at the top.</summary>
+        ''' <summary>
+        ''' The chart fills the width between the margins at its screen proportions, at the top. (Mono's
+        ''' preview draws a landscape page upright, so the width is kept inside what the page shows.)
+        ''' </summary>
         Private Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
             Dim m As Rectangle = e.MarginBounds
-            Owner.Draw(e.Graphics, New Rectangle(m.Left, m.Top, m.Width, CInt(m.Width * Owner.Height / Math.Max(1, Owner.Width))))
+            Dim w As Integer = CInt(Math.Min(m.Width, e.Graphics.VisibleClipBounds.Width - 2 * m.Left))
+            Owner.Draw(e.Graphics, New Rectangle(m.Left, m.Top, w, CInt(w * Owner.Height / Math.Max(1, Owner.Width))))
         End Sub
 
         Public Sub PrintPreview()
@@ -286,7 +290,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Dim shown = Series.Where(Function(s) s.Enabled).ToList()
             Dim y2On As Boolean = area.AxisY2.Enabled = AxisEnabled.True OrElse
                 (area.AxisY2.Enabled = AxisEnabled.Auto AndAlso shown.Any(Function(s) s.YAxisType = AxisType.Secondary))
-            Dim plot As New Rectangle(bounds.Left + 70, bounds.Top + 15, bounds.Width - If(y2On, 140, 90), bounds.Height - 70)
+            Dim plot As New Rectangle(bounds.Left + 70, bounds.Top + 15, bounds.Width - If(y2On, 150, 90), bounds.Height - 70)
             If plot.Width < 10 OrElse plot.Height < 10 Then Exit Sub
 
             ' The ranges: X by point index, each Y axis over its own series and strip lines.
@@ -372,7 +376,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             TextRenderer.DrawText(g, area.AxisX.Title, Font, New Rectangle(plot.Left, plot.Bottom + 28, plot.Width, 20), area.AxisX.TitleForeColor, TextFormatFlags.HorizontalCenter)
             For Each ax In axes.Skip(1)
                 Dim state = g.Save()
-                g.TranslateTransform(If(ax Is area.AxisY2, plot.Right + 62, bounds.Left + 2), plot.Bottom)
+                g.TranslateTransform(If(ax Is area.AxisY2, plot.Right + 58, bounds.Left + 2), plot.Bottom)
                 g.RotateTransform(-90)
                 Using b As New SolidBrush(ax.TitleForeColor)
                     g.DrawString(ax.Title, Font, b, New RectangleF(0, 0, plot.Height, 20), New StringFormat With {.Alignment = StringAlignment.Center})
