@@ -170,10 +170,10 @@ Public Class FlatComboBox
 End Class
 
 ''' <summary>
-''' A check box: a click toggles Checked and raises CheckedChanged; setting Checked in code raises
-''' nothing, so handlers can set the other boxes.
+''' What the check box, the option button and the toggle share: Checked, the CheckedChanged event,
+''' the colours and the style option, and the painting of a mark beside the text.
 ''' </summary>
-Public Class FlatCheckBox
+Public MustInherit Class FlatCheckControl
     Inherits Control
 
     Public Enum _Options
@@ -181,11 +181,17 @@ Public Class FlatCheckBox
         Style2
     End Enum
 
-    Private _Checked As Boolean
+    Protected _Checked As Boolean
+    Private O As _Options = _Options.Style1
     Public Event CheckedChanged(ByVal sender As Object)
     Public Property BaseColor As Color = Color.FromArgb(45, 47, 49)
     Public Property BorderColor As Color = Color.FromArgb(35, 168, 109)
-    Private O As _Options = _Options.Style1
+
+    Sub New()
+        SetStyle(ControlStyles.SupportsTransparentBackColor Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint, True)
+        ForeColor = Color.White
+    End Sub
+
     Public Property Options As _Options
         Get
             Return O
@@ -195,13 +201,7 @@ Public Class FlatCheckBox
         End Set
     End Property
 
-    Sub New()
-        SetStyle(ControlStyles.SupportsTransparentBackColor Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint, True)
-        ForeColor = Color.White
-        Size = New Size(112, 22)
-    End Sub
-
-    Public Property Checked As Boolean
+    Public Overridable Property Checked As Boolean
         Get
             Return _Checked
         End Get
@@ -211,28 +211,44 @@ Public Class FlatCheckBox
         End Set
     End Property
 
-    Protected Overrides Sub OnClick(e As EventArgs)
-        _Checked = Not _Checked
+    Protected Sub RaiseCheckedChanged()
         Invalidate()
         RaiseEvent CheckedChanged(Me)
+    End Sub
+
+    ''' <summary>A square (or round) mark, filled while Checked, and the text beside it.</summary>
+    Protected Sub PaintMark(ByVal g As Graphics, ByVal round As Boolean)
+        g.Clear(BackColor)
+        g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        Dim mark As New Rectangle(0, 2, 15, 15), dot As New Rectangle(4, 6, 8, 8)
+        Using b As New SolidBrush(BaseColor), p As New Pen(BorderColor), c As New SolidBrush(If(Enabled, BorderColor, Color.Gray))
+            If round Then g.FillEllipse(b, mark) : g.DrawEllipse(p, mark) Else g.FillRectangle(b, mark) : g.DrawRectangle(p, mark)
+            If _Checked AndAlso round Then g.FillEllipse(c, dot)
+            If _Checked AndAlso Not round Then g.FillRectangle(c, dot)
+        End Using
+        TextRenderer.DrawText(g, Text, Font, New Point(20, 1), If(Enabled, ForeColor, Color.Gray))
+    End Sub
+End Class
+
+''' <summary>
+''' A check box: a click toggles Checked and raises CheckedChanged; setting Checked in code raises
+''' nothing, so handlers can set the other boxes.
+''' </summary>
+Public Class FlatCheckBox
+    Inherits FlatCheckControl
+
+    Sub New()
+        Size = New Size(112, 22)
+    End Sub
+
+    Protected Overrides Sub OnClick(e As EventArgs)
+        _Checked = Not _Checked
+        RaiseCheckedChanged()
         MyBase.OnClick(e)
     End Sub
 
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
-        e.Graphics.Clear(BackColor)
-        Dim box As New Rectangle(0, 2, 15, 15)
-        Using b As New SolidBrush(BaseColor)
-            e.Graphics.FillRectangle(b, box)
-        End Using
-        Using p As New Pen(BorderColor)
-            e.Graphics.DrawRectangle(p, box)
-        End Using
-        If _Checked Then
-            Using b As New SolidBrush(If(Enabled, BorderColor, Color.Gray))
-                e.Graphics.FillRectangle(b, 4, 6, 8, 8)
-            End Using
-        End If
-        TextRenderer.DrawText(e.Graphics, Text, Font, New Point(20, 1), If(Enabled, ForeColor, Color.Gray))
+        PaintMark(e.Graphics, False)
     End Sub
 End Class
 
@@ -241,34 +257,13 @@ End Class
 ''' change of Checked raises CheckedChanged.
 ''' </summary>
 Public Class RadioButton
-    Inherits Control
-
-    Public Enum _Options
-        Style1
-        Style2
-    End Enum
-
-    Private _Checked As Boolean
-    Public Event CheckedChanged(ByVal sender As Object)
-    Public Property BaseColor As Color = Color.FromArgb(45, 47, 49)
-    Public Property BorderColor As Color = Color.FromArgb(35, 168, 109)
-    Private O As _Options = _Options.Style1
-    Public Property Options As _Options
-        Get
-            Return O
-        End Get
-        Set(value As _Options)
-            O = value
-        End Set
-    End Property
+    Inherits FlatCheckControl
 
     Sub New()
-        SetStyle(ControlStyles.SupportsTransparentBackColor Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint, True)
-        ForeColor = Color.White
         Size = New Size(195, 22)
     End Sub
 
-    Public Property Checked As Boolean
+    Public Overrides Property Checked As Boolean
         Get
             Return _Checked
         End Get
@@ -280,8 +275,7 @@ Public Class RadioButton
                     If c IsNot Me AndAlso TypeOf c Is RadioButton Then DirectCast(c, RadioButton).Checked = False
                 Next
             End If
-            Invalidate()
-            RaiseEvent CheckedChanged(Me)
+            RaiseCheckedChanged()
         End Set
     End Property
 
@@ -291,21 +285,7 @@ Public Class RadioButton
     End Sub
 
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
-        e.Graphics.Clear(BackColor)
-        e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-        Dim circle As New Rectangle(0, 2, 15, 15)
-        Using b As New SolidBrush(BaseColor)
-            e.Graphics.FillEllipse(b, circle)
-        End Using
-        Using p As New Pen(BorderColor)
-            e.Graphics.DrawEllipse(p, circle)
-        End Using
-        If _Checked Then
-            Using b As New SolidBrush(If(Enabled, BorderColor, Color.Gray))
-                e.Graphics.FillEllipse(b, 4, 6, 8, 8)
-            End Using
-        End If
-        TextRenderer.DrawText(e.Graphics, Text, Font, New Point(20, 1), If(Enabled, ForeColor, Color.Gray))
+        PaintMark(e.Graphics, True)
     End Sub
 End Class
 
@@ -313,54 +293,24 @@ End Class
 ''' An on/off switch: a click toggles Checked and raises CheckedChanged.
 ''' </summary>
 Public Class FlatToggle
-    Inherits Control
-
-    Public Enum _Options
-        Style1
-        Style2
-    End Enum
-
-    Private _Checked As Boolean
-    Public Event CheckedChanged(ByVal sender As Object)
-    Public Property BaseColor As Color = Color.FromArgb(35, 168, 109)
-    Private O As _Options = _Options.Style1
-    Public Property Options As _Options
-        Get
-            Return O
-        End Get
-        Set(value As _Options)
-            O = value
-        End Set
-    End Property
+    Inherits FlatCheckControl
 
     Sub New()
-        SetStyle(ControlStyles.SupportsTransparentBackColor Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint, True)
+        BaseColor = Color.FromArgb(35, 168, 109)
         Size = New Size(76, 33)
     End Sub
 
-    Public Property Checked As Boolean
-        Get
-            Return _Checked
-        End Get
-        Set(value As Boolean)
-            _Checked = value
-            Invalidate()
-        End Set
-    End Property
-
     Protected Overrides Sub OnClick(e As EventArgs)
-        Checked = Not Checked
-        RaiseEvent CheckedChanged(Me)
+        _Checked = Not _Checked
+        RaiseCheckedChanged()
         MyBase.OnClick(e)
     End Sub
 
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
-        Dim track As New Rectangle(0, 0, Width - 1, Height - 1)
         Using b As New SolidBrush(If(_Checked, BaseColor, Color.FromArgb(66, 76, 85)))
-            e.Graphics.FillRectangle(b, track)
+            e.Graphics.FillRectangle(b, 0, 0, Width - 1, Height - 1)
         End Using
-        Dim knob As New Rectangle(If(_Checked, Width - Height + 2, 2), 2, Height - 5, Height - 5)
-        e.Graphics.FillRectangle(Brushes.WhiteSmoke, knob)
+        e.Graphics.FillRectangle(Brushes.WhiteSmoke, New Rectangle(If(_Checked, Width - Height + 2, 2), 2, Height - 5, Height - 5))
         TextRenderer.DrawText(e.Graphics, If(_Checked, "ON", "OFF"), Font, New Rectangle(If(_Checked, 0, Height), 0, Width - Height, Height), Color.White, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
     End Sub
 End Class
