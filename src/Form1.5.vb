@@ -304,7 +304,6 @@ Partial Public Class Form1
     ''' Reads a saved log back into myAL, redraws the curves and shows the last line's values.
     ''' </summary>
     Private Sub lblOpenFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblOpenFile.Click
-        If blnMess Then Exit Sub
         OpenFileDialog1.Title = lblOpenFile.Tag
         OpenFileDialog1.Filter = "CSV|*.csv|*.*|*.*"
         OpenFileDialog1.FileName = ""
@@ -313,10 +312,9 @@ Partial Public Class Form1
         Reset_Values()
         Load_Chart()
         If IsNumeric(txtNennC.Text) Then NennC = CInt(txtNennC.Text)
-        Dim f() As String = Nothing
+        Dim f() As String
         For Each line As String In System.IO.File.ReadAllLines(OpenFileDialog1.FileName)
             f = line.Split(";"c)
-            If f.Length < 4 OrElse Not IsNumeric(f(1)) Then Continue For
             myAL.Add(line)
             Set_SeriesPoints(CDbl(f(1)) / 1000, CDbl(f(0)) / 1000, CLng(f(2)))
         Next
