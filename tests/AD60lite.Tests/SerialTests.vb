@@ -9,7 +9,7 @@ Public Class SerialTests
     End Function
 
     Private Shared Function Finished(ByVal f As Form1) As Boolean
-        Return Not Running(f) AndAlso f.lblIcon.Text = CStr(Field(f, "string6"))
+        Return Not Running(f) AndAlso f.lblIcon.Text = CStr(Field(f, "string6")) AndAlso f.lblVoltageValue.ImageList IsNot Nothing
     End Function
 
     Private Shared Function Log(ByVal f As Form1) As List(Of String())

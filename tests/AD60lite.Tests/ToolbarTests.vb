@@ -1,7 +1,7 @@
 ''' <summary>New, save, open, print, the options panel and the debug window (Form1.4.vb, Form1.5.vb).</summary>
 Public Class ToolbarTests
 
-    ''' <summary>A short A36 measurement from the device stand-in, run to its end.</summary>
+    ''' <summary>A short A36 measurement from the device stand-in, run to its end and rated.</summary>
     Private Shared Function Measured() As Form1
         Dim f = Ui.Start()
         Using New Cable("COM3", "--capacity", "200", "--fps", "80")
@@ -10,7 +10,7 @@ Public Class ToolbarTests
             SetUpBattery(f, "Li-Po", "11.1", "2000")
             Choose(f.cboEntladestromA36, "2 A")
             Click(f.btnStart)
-            Assert.True(WaitFor(Function() Not CBool(Field(f, "blnMess")) AndAlso f.Chart1.Series("Volt").Points.Count > 0, 60))
+            Assert.True(WaitFor(Function() Not CBool(Field(f, "blnMess")) AndAlso f.lblVoltageValue.ImageList IsNot Nothing, 60))
         End Using
         Return f
     End Function
