@@ -108,13 +108,13 @@ Public Class SerialTests
     <Fact>
     Public Sub A36Measurement_EndsWhenTheDeviceSendsE()
         Dim f = Ui.Start()
-        Using New Cable("COM3", "--capacity", "1500", "--fps", "80")
+        Using New Cable("COM3", "--capacity", "1500", "--fps", "20")
             Choose(f.cboComport, "COM3")
             Click(f.RadioButton2)
             SetUpBattery(f, "Li-Po", "11.1", "2000")
             Choose(f.cboEntladestromA36, "6 A")
             Click(f.btnStart)
-            Assert.True(WaitFor(Function() Finished(f), 60))
+            Assert.True(WaitFor(Function() Finished(f), 120))
             Assert.True(CInt(Log(f).Last()(1)) >= 7800)
             Assert.Equal("ok", f.lblResultText.Text)
         End Using

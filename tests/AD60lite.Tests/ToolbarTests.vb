@@ -4,11 +4,11 @@ Public Class ToolbarTests
     ''' <summary>A short A36 measurement from the device stand-in, run to its end and rated.</summary>
     Private Shared Function Measured() As Form1
         Dim f = Ui.Start()
-        Using New Cable("COM3", "--capacity", "200", "--fps", "80")
+        Using New Cable("COM3", "--capacity", "200", "--fps", "20")
             Choose(f.cboComport, "COM3")
             Click(f.RadioButton2)
             SetUpBattery(f, "Li-Po", "11.1", "2000")
-            Choose(f.cboEntladestromA36, "2 A")
+            Choose(f.cboEntladestromA36, "6 A")
             Click(f.btnStart)
             Assert.True(WaitFor(Function() Not CBool(Field(f, "blnMess")) AndAlso f.lblVoltageValue.ImageList IsNot Nothing, 60))
         End Using
