@@ -106,9 +106,12 @@ Module Device
         End SyncLock
     End Sub
 
-    ''' <summary>The battery's voltage under load after DrawnMah, at CurrentMa.</summary>
+    ''' <summary>
+    ''' The battery's voltage under load after DrawnMah, at CurrentMa. Past its capacity the battery
+    ''' is empty and its voltage collapses to 0 within a fifth more, so every cut-off is reached.
+    ''' </summary>
     Function Volt() As Double
-        Dim dod As Double = Math.Min(1, DrawnMah / Capacity)
+        Dim dod As Double = DrawnMah / Capacity
         Return Math.Max(0, FullVolt * (1 - 0.2 * dod - 0.3 * dod ^ 6) - CurrentMa / 1000 * RiMilliOhm / 1000)
     End Function
 
