@@ -1,7 +1,8 @@
 ' Stand-in for System.Windows.Forms.DataVisualization.Charting, whose Mono build cannot build or
 ' draw Form1's chart. Only the members the program uses: it draws each enabled series as a line
 ' (X by point index), the Y and Y2 axes scaled to their series, titles, grids, tick marks and strip
-' lines in the colours set, and prints the chart on each page of Printing.PrintDocument.
+' lines in the colours set, repaints when the program changes what it draws, and prints the chart
+' on each page of Printing.PrintDocument.
 Imports System.ComponentModel
 Imports System.Collections.ObjectModel
 Imports System.Drawing.Drawing2D
@@ -42,7 +43,21 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         NotSet = 12
     End Enum
 
+    ''' <summary>
+    ''' Base of what the chart draws. The properties that the program changes on a drawn chart (shown,
+    ''' titles, colours) set through Change, which repaints the charts, as the framework's chart does.
+    ''' </summary>
+    Public MustInherit Class ChartElement
+        Friend Shared Event Changed()
+
+        Protected Shared Sub Change(Of T)(ByRef field As T, ByVal value As T)
+            field = value
+            RaiseEvent Changed()
+        End Sub
+    End Class
+
     Public Class ChartNamedElement
+        Inherits ChartElement
         Public Property Name As String = ""
     End Class
 
@@ -120,21 +135,61 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Public Property ChartArea As String = ""
         Public Property Legend As String = ""
         Public Property ChartType As SeriesChartType = SeriesChartType.Line
-        Public Property Color As Color = Color.Empty
+        Private _Color As Color = Color.Empty, _Enabled As Boolean = True
+        Public Property Color As Color
+            Get
+                Return _Color
+            End Get
+            Set(value As Color)
+                Change(_Color, value)
+            End Set
+        End Property
         Public Property BorderWidth As Integer = 1
         Public Property YAxisType As AxisType = AxisType.Primary
-        Public Property Enabled As Boolean = True
+        Public Property Enabled As Boolean
+            Get
+                Return _Enabled
+            End Get
+            Set(value As Boolean)
+                Change(_Enabled, value)
+            End Set
+        End Property
         Public ReadOnly Property Points As New DataPointCollection
     End Class
 
     Public Class LabelStyle
-        Public Property ForeColor As Color = Color.Black
+        Inherits ChartElement
+        Private _ForeColor As Color = Color.Black
+        Public Property ForeColor As Color
+            Get
+                Return _ForeColor
+            End Get
+            Set(value As Color)
+                Change(_ForeColor, value)
+            End Set
+        End Property
     End Class
 
     Public Class Grid
-        Public Property Enabled As Boolean = True
+        Inherits ChartElement
+        Private _Enabled As Boolean = True, _LineColor As Color = Color.Black
+        Public Property Enabled As Boolean
+            Get
+                Return _Enabled
+            End Get
+            Set(value As Boolean)
+                Change(_Enabled, value)
+            End Set
+        End Property
         Public Property Interval As Double = 0
-        Public Property LineColor As Color = Color.Black
+        Public Property LineColor As Color
+            Get
+                Return _LineColor
+            End Get
+            Set(value As Color)
+                Change(_LineColor, value)
+            End Set
+        End Property
         Public Property LineDashStyle As ChartDashStyle = ChartDashStyle.Solid
         Public Property LineWidth As Integer = 1
     End Class
@@ -154,14 +209,45 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
     End Class
 
     Public Class Axis
-        Public Property Title As String = ""
-        Public Property TitleForeColor As Color = Color.Black
-        Public Property LineColor As Color = Color.Black
+        Inherits ChartElement
+        Private _Title As String = "", _TitleForeColor As Color = Color.Black, _LineColor As Color = Color.Black
+        Private _Enabled As AxisEnabled = AxisEnabled.Auto
+        Public Property Title As String
+            Get
+                Return _Title
+            End Get
+            Set(value As String)
+                Change(_Title, value)
+            End Set
+        End Property
+        Public Property TitleForeColor As Color
+            Get
+                Return _TitleForeColor
+            End Get
+            Set(value As Color)
+                Change(_TitleForeColor, value)
+            End Set
+        End Property
+        Public Property LineColor As Color
+            Get
+                Return _LineColor
+            End Get
+            Set(value As Color)
+                Change(_LineColor, value)
+            End Set
+        End Property
         Public Property LineWidth As Integer = 1
         Public Property LineDashStyle As ChartDashStyle = ChartDashStyle.Solid
         Public Property Interval As Double = 0
         Public Property IsMarginVisible As Boolean = True
-        Public Property Enabled As AxisEnabled = AxisEnabled.Auto
+        Public Property Enabled As AxisEnabled
+            Get
+                Return _Enabled
+            End Get
+            Set(value As AxisEnabled)
+                Change(_Enabled, value)
+            End Set
+        End Property
         Public ReadOnly Property LabelStyle As New LabelStyle
         Public ReadOnly Property MajorGrid As New Grid
         Public ReadOnly Property MinorGrid As New Grid With {.Enabled = False}
@@ -191,7 +277,15 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
     Public Class ChartArea
         Inherits ChartNamedElement
-        Public Property BackColor As Color = Color.White
+        Private _BackColor As Color = Color.White
+        Public Property BackColor As Color
+            Get
+                Return _BackColor
+            End Get
+            Set(value As Color)
+                Change(_BackColor, value)
+            End Set
+        End Property
         Public ReadOnly Property AxisX As New Axis
         Public ReadOnly Property AxisY As New Axis
         Public ReadOnly Property AxisY2 As New Axis With {.Enabled = AxisEnabled.False}
@@ -249,6 +343,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Sub New()
             SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.ResizeRedraw, True)
             Printing = New PrintingManager(Me)
+            AddHandler ChartElement.Changed, AddressOf Invalidate
             ChartAreas.Changed = AddressOf Invalidate
             Series.Changed = Sub()
                                  For Each s As Series In Series
@@ -256,6 +351,11 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                                  Next
                                  Invalidate()
                              End Sub
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            RemoveHandler ChartElement.Changed, AddressOf Invalidate
+            MyBase.Dispose(disposing)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
