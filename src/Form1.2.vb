@@ -49,16 +49,16 @@ Partial Public Class Form1
         iCells = 0
         NennU = 0
         AbschaltU = 0
-      Case 1  'LiFePo4
+      Case 1  'Li-Ion
         ' RadioButton1 widens the offered cell count, here from 10 to 16.
         If RadioButton1.Checked Then iCells = 16 Else iCells = 10
         NennU = 3.6
         AbschaltU = 2.5
-      Case 2  'LiIo
+      Case 2  'Li-Po
         If RadioButton1.Checked Then iCells = 16 Else iCells = 10
         NennU = 3.7
         AbschaltU = 2.6
-      Case 3  'LiPo
+      Case 3  'LiFePo4
         If RadioButton1.Checked Then iCells = 18 Else iCells = 10
         NennU = 3.3
         AbschaltU = 2.5
@@ -108,7 +108,7 @@ Partial Public Class Form1
       Dim iEntladeStrom As Integer
       txtNennC.Enabled = True : txtCurrent.Enabled = True : rdb05C.Enabled = True : rdb1C.Enabled = True : rdb2C.Enabled = True : rdbMaximum.Enabled = True
       ' The cut-off scales the per-cell value by the cell count. The count comes from the selected
-      ' voltage divided by the per-cell nominal in cboNennU.Tag. Example: LiIo 11.1 V / 3.7 = 3
+      ' voltage divided by the per-cell nominal in cboNennU.Tag. Example: Li-Po 11.1 V / 3.7 = 3
       ' cells, times 2.6 V gives "7.80".
       dAbschaltU = (CDbl(cboNennU.Text) / CDbl(cboNennU.Tag)) * CDbl(txtAbschaltU.Tag)
       txtAbschaltU.Text = FormatNumber(dAbschaltU, 2)
@@ -326,10 +326,10 @@ Partial Public Class Form1
   Private Sub Show_Lang(ByVal Lang As String)
     Me.Cursor = Cursors.WaitCursor
 
-    Dim XMLFilename As String = "lang_" & Lang & ".xml"
+    Dim XMLFilename As String = Path.Combine(Application.StartupPath, "lang_" & Lang & ".xml")
     Dim contents As String
-    ' The name is relative, so it is resolved against the current working directory, not
-    ' Application.StartupPath. If the file is missing, all texts stay as they were.
+    ' The file lies next to the executable, where Read_XML_Lang lists the languages. If it is
+    ' missing, all texts stay as they were.
     If File.Exists(XMLFilename) Then
       Using sr As New StreamReader(XMLFilename)
         contents = sr.ReadToEnd()

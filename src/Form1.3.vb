@@ -78,7 +78,8 @@ Partial Public Class Form1
                             ' PadLeft never shortens a longer value.
                             strSend = strSend.PadLeft(5, "0"c)
                             Open_ComPortDischarge("M@25000001" & strSend & "~")
-                            Timer3.Enabled = True
+                            ' A port that failed to open has cleared blnMess, so no start follows.
+                            Timer3.Enabled = blnMess
 
                             If FlatToggle2.Checked = True Then
                                 Chart1.ChartAreas(0).AxisY2.Enabled = AxisEnabled.True
@@ -244,6 +245,7 @@ Partial Public Class Form1
         sb.Append("~")
 
         Open_ComPortDischarge(sb.ToString())
+        If Not blnMess Then Exit Sub
         SetButton_Messung("1")
         Set_ControlsOnOff(False)
         SetText_lblIcon(string5)
@@ -277,6 +279,8 @@ Partial Public Class Form1
                 SerialPort2.Write(strSend)
             End If
         Catch ex As Exception
+            ' Without the port no measurement runs, so a new start stays possible.
+            blnMess = False
             MsgBox(ex.Message.ToString, MsgBoxStyle.Exclamation)
         End Try
 
@@ -388,9 +392,9 @@ Partial Public Class Form1
             Dim d As New SetChartCallback(AddressOf Set_SeriesPoints)
             Me.Invoke(d, New Object() {volt, curr, sek})
         Else
-            Series1.Points.Add(New Double() {volt, sek})
-            Series2.Points.Add(New Double() {curr, sek})
-            Series1b.Points.Add(New Double() {AbschaltVolt, sek})
+            Series1.Points.AddXY(sek, volt)
+            Series2.Points.AddXY(sek, curr)
+            Series1b.Points.AddXY(sek, AbschaltVolt)
         End If
     End Sub
 

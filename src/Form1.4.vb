@@ -45,6 +45,7 @@ Partial Public Class Form1
             ' The scan gives up after COM30. Reaching 31 means no probed port answered.
             If iScanPort = 31 Then
                 Timer1.Enabled = False
+                If SerialPort1.IsOpen Then SerialPort1.Close()
                 Me.Cursor = System.Windows.Forms.Cursors.Default
                 MsgBox(string2, MsgBoxStyle.Exclamation)
                 Exit Sub
@@ -304,9 +305,9 @@ Partial Public Class Form1
         strpl.Interval = 0 ' Hides Shading
         Schwelle = (Replace(txtAbschaltU.Text, ",", "."))
         strpl.IntervalOffsetType = DateTimeIntervalType.NotSet
-        ' Int drops the fraction, so a cut-off of 10.8 V places the strip at 10 V. With StripWidth
-        ' 0.5 the band then covers 10 to 10.5 V.
-        strpl.IntervalOffset = Int(AbschaltVolt)
+        ' Val reads Schwelle, the cut-off text with a point as decimal sign, so 10,8 V places the
+        ' strip at 10.8 V. With StripWidth 0.5 the band then covers 10.8 to 11.3 V.
+        strpl.IntervalOffset = Val(Schwelle)
         strpl.BackColor = Color.DarkOrange
         strpl.StripWidth = 0.5
         strpl.Text = lblAkkuAbschaltU.Text
@@ -338,6 +339,7 @@ Partial Public Class Form1
             'Set colour scheme back for screen
             Load_ChartColorPrinter(False)
         Catch exc As Exception
+            Load_ChartColorPrinter(False)
             MsgBox(exc.Message, MsgBoxStyle.Critical)
         End Try
 

@@ -265,6 +265,7 @@ Partial Public Class Form1
         obj.lblAbschaltU.Text = txtAbschaltU.Text & "V"
 
         obj.ShowDialog()
+        obj.Dispose()
     End Sub
 
     Private Sub FlatButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FlatButton1.Click

@@ -62,7 +62,7 @@ Public Class frmSteps
     End Sub
     Private Sub Berechne_GesamtWerte()
         Dim iSekunden As Int32 = 0
-        Dim imAh As Int32 = 0
+        Dim imAh As Double = 0
         Dim AnzRow As Int16 = 0
         ' The new-row placeholder is included; its empty cells fail IsNumeric and are skipped.
         Dim iRowCount As Int16 = DataGridView1.RowCount - 1
@@ -76,15 +76,15 @@ Public Class frmSteps
             sSekunden = "" & DataGridView1.Rows(AnzRow).Cells(2).Value
             smAh = "" & DataGridView1.Rows(AnzRow).Cells(3).Value
             sCutOff = "" & DataGridView1.Rows(AnzRow).Cells(4).Value
-            If IsNumeric(sSekunden) And IsNumeric(smAh) Then
+            If IsNumeric(sSekunden) And IsNumeric(smAh) And IsNumeric(sCutOff) Then
                 iSekunden = iSekunden + Int(sSekunden)
-                imAh = imAh + Int(sCutOff)
+                imAh = imAh + CDbl(sCutOff)
                 DrawLine(sSekunden, smAh)
             End If
         Next
         lblCalculateTime.Tag = iSekunden
         lblCalculateTime.Text = Show_Zeit(iSekunden)
-        lblCalculateKapazität.Text = imAh & " mA"
+        lblCalculateKapazität.Text = CLng(imAh) & " mAh"
         lblCalculateKapazität.Tag = imAh
     End Sub
     ''' <summary>
@@ -109,14 +109,14 @@ Public Class frmSteps
             DataGridView1.Rows(currentRowIx).Cells(5).Value = sCutOff
         End If
         If IsNumeric(sStufe) And IsNumeric(sStrom) Then
-            ' A step longer than one second above iMaxPeak, e.g. 60000 mA = 60 A, is set to one
-            ' second and its current cleared.
-            If (Int(sStrom) / 1000 > iMaxPeak) And (Int(sStufe) > 1) Then
+            ' A step longer than one second above iMaxDischargeCurrent, e.g. 40000 mA = 40 A, is set
+            ' to one second and its current cleared; up to iMaxPeak is allowed for one second.
+            If (Int(sStrom) / 1000 > iMaxDischargeCurrent) And (Int(sStufe) > 1) Then
                 MsgBox("Sie können den Peakstrom in Höhe von " & iMaxPeak & "A für maximal eine Sekunde angeben!", MsgBoxStyle.Exclamation)
                 DataGridView1.Rows(currentRowIx).Cells(3).Value = DBNull.Value
                 DataGridView1.Rows(currentRowIx).Cells(2).Value = "1"
-            ElseIf (Int(sStrom) / 1000 > iMaxDischargeCurrent) Then
-                MsgBox("Sie keinen höheren Entladestrom als " & iMaxDischargeCurrent & "A eingeben!", MsgBoxStyle.Exclamation)
+            ElseIf (Int(sStrom) / 1000 > iMaxPeak) Then
+                MsgBox("Sie keinen höheren Entladestrom als " & iMaxPeak & "A eingeben!", MsgBoxStyle.Exclamation)
                 DataGridView1.Rows(currentRowIx).Cells(3).Value = DBNull.Value
             Else
                 ' Too long a step exits before mAh and totals are updated.
@@ -133,7 +133,7 @@ Public Class frmSteps
         End If
     End Sub
     Private Sub frmSteps_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        gTable.Columns.Add("idnr", Type.GetType("System.Int64"))
+        gTable.Columns.Add("idnr", Type.GetType("System.Int64")).AutoIncrement = True
         gTable.Columns.Add("Stufe", Type.GetType("System.Int32"))
         gTable.Columns.Add("Sekunden", Type.GetType("System.Int64"))
         gTable.Columns.Add("Strom (mA)", Type.GetType("System.Int64"))
@@ -188,6 +188,7 @@ Public Class frmSteps
             gTable.TableName = "MeasuringTemplate"
             gTable.WriteXml(SaveFileDialog1.FileName, XmlWriteMode.WriteSchema)
         End If
+        SaveFileDialog1.Dispose()
 
     End Sub
 
@@ -199,9 +200,15 @@ Public Class frmSteps
             Dim DataSet1 As New DataSet
             Dim bSource As New BindingSource
 
-            DataSet1.ReadXml(OpenFileDialog1.FileName)
-            bSource.DataSource = DataSet1.Tables(0)
-            ' The grid shows the file's first table; gTable is left unchanged.
+            Try
+                DataSet1.ReadXml(OpenFileDialog1.FileName)
+                ' The file's first table becomes gTable, so edits to it are what Save writes.
+                gTable = DataSet1.Tables(0)
+            Catch ex As Exception
+                MsgBox(ex.Message.ToString, MsgBoxStyle.Exclamation)
+                Exit Sub
+            End Try
+            bSource.DataSource = gTable
             DataGridView1.DataSource = bSource
 
             Call Berechne_GesamtWerte()

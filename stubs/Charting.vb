@@ -1,6 +1,6 @@
 ' Stand-in for System.Windows.Forms.DataVisualization.Charting, whose Mono build cannot build or
 ' draw Form1's chart. Only the members the program uses: it draws each enabled series as a line
-' (X by point index), the Y and Y2 axes scaled to their series, titles, grids, tick marks and strip
+' (X by each point's XValue), the Y and Y2 axes scaled to their series, titles, grids, tick marks and strip
 ' lines in the colours set, repaints when the program changes what it draws, and prints the chart
 ' on each page of Printing.PrintDocument.
 Imports System.ComponentModel
@@ -109,6 +109,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
     End Class
 
     Public Class DataPoint
+        Public Property XValue As Double
         Public Property YValues As Double()
     End Class
 
@@ -118,10 +119,9 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Friend Changed As Action = Sub()
                                    End Sub
 
-        Public Overloads Function Add(ByVal ParamArray y As Double()) As DataPoint
-            Dim p As New DataPoint With {.YValues = y}
-            Add(p)
-            Return p
+        Public Function AddXY(ByVal xValue As Double, ByVal yValue As Double) As Integer
+            Add(New DataPoint With {.XValue = xValue, .YValues = {yValue}})
+            Return Count - 1
         End Function
 
         Protected Overrides Sub InsertItem(index As Integer, item As DataPoint)
@@ -393,9 +393,9 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Dim plot As New Rectangle(bounds.Left + 70, bounds.Top + 15, bounds.Width - If(y2On, 150, 90), bounds.Height - 70)
             If plot.Width < 10 OrElse plot.Height < 10 Then Exit Sub
 
-            ' The ranges: X by point index, each Y axis over its own series and strip lines.
-            Dim count As Integer = Math.Max(2, If(shown.Count = 0, 0, shown.Max(Function(s) s.Points.Count)))
-            area.AxisX.Scale(0, count - 1)
+            ' The ranges: X over the points' X values, each Y axis over its own series and strip lines.
+            Dim xs = shown.SelectMany(Function(s) s.Points.Select(Function(p) p.XValue)).ToList()
+            If xs.Count = 0 Then area.AxisX.Scale(0, 1) Else area.AxisX.Scale(xs.Min(), xs.Max())
             For Each ax In {area.AxisY, area.AxisY2}
                 Dim onAxis = shown.Where(Function(s) (s.YAxisType = AxisType.Secondary) = (ax Is area.AxisY2)).SelectMany(Function(s) s.Points.Select(Function(p) p.YValues(0))).ToList()
                 For Each sl In ax.StripLines
@@ -491,7 +491,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             For Each s In shown
                 If s.Points.Count < 2 Then Continue For
                 Dim ax As Axis = If(s.YAxisType = AxisType.Secondary, area.AxisY2, area.AxisY)
-                Dim pts = s.Points.Select(Function(p, i) New PointF(px(i), py(ax, p.YValues(0)))).ToArray()
+                Dim pts = s.Points.Select(Function(p) New PointF(px(p.XValue), py(ax, p.YValues(0)))).ToArray()
                 Using p As New Pen(If(s.Color.IsEmpty, ForeColor, s.Color), s.BorderWidth)
                     g.DrawLines(p, pts)
                 End Using

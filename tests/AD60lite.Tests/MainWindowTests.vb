@@ -53,6 +53,8 @@ Public Class MainWindowTests
     Public Sub Language_ListsTheFilesAndSwitchesCaptionsAndMessages()
         Dim f = Ui.Start()
         Assert.Equal({"DE", "EN"}, f.FlatComboBoxLang.Items.Cast(Of String).OrderBy(Function(x) x).ToArray())
+        ' Started from another folder, the files beside the program are still read.
+        Environment.CurrentDirectory = IO.Path.GetTempPath()
         Choose(f.FlatComboBoxLang, "EN")
         Assert.Equal("Settings", f.FormSkin1.Text)
         Assert.Equal("Cut-off voltage", f.lblAkkuAbschaltU.Text)

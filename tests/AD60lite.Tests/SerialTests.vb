@@ -71,12 +71,32 @@ Public Class SerialTests
             Assert.Equal(lines.Count, Points(f))
             Assert.Equal(lines.Count, f.Chart1.Series("Strom").Points.Count)
             Assert.Equal(2.0, f.Chart1.Series("Strom").Points.Last().YValues(0))
+            Assert.Equal(CDbl(lines.Last()(2)), f.Chart1.Series("Volt").Points.Last().XValue)
             Assert.InRange(CInt(lines.Last()(1)), 7800, 8300)
             Assert.Equal("schlecht", f.lblResultText.Text)
             Assert.Same(f.ImageList2, f.lblVoltageValue.ImageList)
             Assert.Equal(0, f.lblVoltageValue.ImageIndex)
             Assert.Equal("Start", f.btnStart.Text)
             Assert.True(f.cboAkkusystem.Enabled)
+        End Using
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AD60Start_WithoutThePort_ShowsTheErrorAndCanStartAgain()
+        Dim f = Ui.Start()
+        Choose(f.cboComport, "COM3")
+        SetUpBattery(f, "Li-Po", "11.1", "2000")
+        Click(f.btnStart)
+        Assert.True(WaitFor(Function() Messages.Count = 1, 5))
+        Assert.False(Running(f))
+        Assert.False(f.Timer3.Enabled)
+        Using New Cable("COM3", "--fps", "40")
+            Click(f.btnStart)
+            Assert.True(WaitFor(Function() Points(f) > 5, 30))
+            Assert.Equal("Stop", f.btnStart.Text)
+            Click(f.btnStart)
+            Assert.True(WaitFor(Function() Finished(f), 10))
         End Using
         f.Close()
     End Sub

@@ -62,7 +62,7 @@ Public Class StepsTests
                       Assert.Equal(0, CInt(s.DataGridView1(1, 0).Value))
                       Assert.Equal(7.8, CDbl(s.DataGridView1(5, 0).Value))
                       Assert.Equal("00:30:00", s.lblCalculateTime.Text)
-                      Assert.Equal("1000 mA", s.lblCalculateKapazität.Text)
+                      Assert.Equal("1000 mAh", s.lblCalculateKapazität.Text)
                       GoTo_(s, 0, 5)
                       s.DataGridView1.BeginEdit(True)
                       Dim comma As New KeyPressEventArgs(","c)
@@ -73,7 +73,10 @@ Public Class StepsTests
                       Enter(s, 1, 3, "3000")
                       Assert.Equal(1, CInt(s.DataGridView1(1, 1).Value))
                       Assert.Equal("00:40:00", s.lblCalculateTime.Text)
-                      Assert.Equal("1500 mA", s.lblCalculateKapazität.Text)
+                      Assert.Equal("1500 mAh", s.lblCalculateKapazität.Text)
+                      ' Delete on a filled row other than the first reads its idnr.
+                      GoTo_(s, 1, 2)
+                      Raise(s.DataGridView1, "OnKeyUp", New KeyEventArgs(Keys.Delete))
                   End Sub)
     End Sub
 
@@ -85,9 +88,13 @@ Public Class StepsTests
                       Assert.StartsWith("Sie können den Peakstrom", Messages.Last())
                       Assert.Equal("", CStr(s.DataGridView1(3, 0).FormattedValue))
                       Assert.Equal(1, CInt(s.DataGridView1(2, 0).Value))
-                      Enter(s, 0, 3, "35000")
-                      Assert.StartsWith("Sie keinen höheren Entladestrom als 30A", Messages.Last())
+                      Enter(s, 0, 3, "55000")
+                      Assert.StartsWith("Sie keinen höheren Entladestrom als 50A", Messages.Last())
                       Assert.Equal("", CStr(s.DataGridView1(3, 0).FormattedValue))
+                      ' Above 30 A and up to the 50 A peak, one second is allowed.
+                      Enter(s, 0, 3, "36000")
+                      Assert.Equal(2, Messages.Count)
+                      Assert.Equal(10.0, CDbl(s.DataGridView1(4, 0).Value))
                       Enter(s, 0, 3, "1000")
                       Enter(s, 0, 2, "100000")
                       Assert.StartsWith("Die maximale Stufenlänge", Messages.Last())
@@ -99,6 +106,7 @@ Public Class StepsTests
     <Fact>
     Public Sub SaveAndLoad_WriteTheTableAndReadItBackWithTotals()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "steps-" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim edited As String = file.Replace(".xml", "-edited.xml")
         WithSteps(Sub(s)
                       Enter(s, 0, 2, "1800")
                       Enter(s, 0, 3, "2000")
@@ -119,8 +127,22 @@ Public Class StepsTests
                       Click(s.FlatButton2)
                       Assert.Equal("3000", CStr(s.DataGridView1(3, 1).Value))
                       Assert.Equal("00:40:00", s.lblCalculateTime.Text)
-                      Assert.Equal("1500 mA", s.lblCalculateKapazität.Text)
+                      Assert.Equal("1500 mAh", s.lblCalculateKapazität.Text)
+                      ' A loaded table takes edits and is what Save writes; the mAh are not cut per row.
+                      Enter(s, 1, 2, "601")
+                      Assert.Equal("1501 mAh", s.lblCalculateKapazität.Text)
+                      FileName = edited
+                      Click(s.FlatButton1)
                   End Sub)
-        IO.File.Delete(file)
+        WithSteps(Sub(s)
+                      FileName = edited
+                      Click(s.FlatButton2)
+                      Assert.Equal("00:40:01", s.lblCalculateTime.Text)
+                      ' Rows whose mAh is blank are left out of the totals.
+                      IO.File.WriteAllText(edited, Text.RegularExpressions.Regex.Replace(IO.File.ReadAllText(edited), "<mAh>[^<]*</mAh>", ""))
+                      Click(s.FlatButton2)
+                      Assert.Equal("0 mAh", s.lblCalculateKapazität.Text)
+                  End Sub)
+        IO.File.Delete(file) : IO.File.Delete(edited)
     End Sub
 End Class
