@@ -1,8 +1,8 @@
 ' Stand-in for System.Windows.Forms.DataVisualization.Charting, whose Mono build cannot build or
 ' draw Form1's chart. Only the members the program uses: it draws each enabled series as a line
-' (X by each point's XValue), the Y and Y2 axes scaled to their series, titles, grids, tick marks and strip
-' lines in the colours set, repaints when the program changes what it draws, and prints the chart
-' on each page of Printing.PrintDocument.
+' against its points' X values, the Y and Y2 axes scaled to their series, titles, grids, tick marks
+' and strip lines in the colours set, repaints when the program changes what it draws, and prints
+' the chart on each page of Printing.PrintDocument.
 Imports System.ComponentModel
 Imports System.Collections.ObjectModel
 Imports System.Drawing.Drawing2D
