@@ -243,9 +243,9 @@ Partial Public Class Form1
     ' 6 A; 3.6 V gives 19.4, so 19, capped to 9 below.
     iOffset = 70 / CDbl(cboNennU.Text)
 
-    Dim i9MaxC As Short = 9
+    Dim iMaxCurrent As Short = 9
 
-    If iOffset > i9MaxC Then iOffset = i9MaxC
+    If iOffset > iMaxCurrent Then iOffset = iMaxCurrent
 
     Dim iEntladestrom As Integer = 0
     Dim iMaxValue As Integer = iOffset * 1000

@@ -70,7 +70,7 @@ Partial Public Class Form1
                             NennWh = (CDbl(cboNennU.Text) * (NennC / 1000))
                             AbschaltVolt = CDbl(txtAbschaltU.Text)
                             ' blnMess is set before the port opens, because
-                            ' myComPort2_DataReceived ignores all data while it is False.
+                            ' SerialPort2_DataReceived ignores all data while it is False.
                             blnMess = True
 
                             Dim strSend As String = txtNennC.Text
@@ -93,7 +93,7 @@ Partial Public Class Form1
                 'Messagebox - blnMess=True vorher Mess-Typ?
                 Dim answer As DialogResult
                 ' Choosing Yes only writes the stop frame. blnMess stays True here and is cleared
-                ' in myComPort2_DataReceived once a "$" arrives.
+                ' in SerialPort2_DataReceived once a "$" arrives.
                 answer = MessageBox.Show(string4, "Warnung", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
                 ' Handles the user's response.
@@ -289,7 +289,7 @@ Partial Public Class Form1
     'CONTROL_RESULT :
     '$A50080020000000000000
     'GESAMT: $A500000000000000000000
-    Private Sub myComPort2_DataReceived(sender As Object, e As SerialDataReceivedEventArgs) Handles SerialPort2.DataReceived
+    Private Sub SerialPort2_DataReceived(sender As Object, e As SerialDataReceivedEventArgs) Handles SerialPort2.DataReceived
         If blnMess Then
             ' DataReceived fires on a thread-pool thread and may deliver part of a frame, so text
             ' builds up in Echo until a whole frame or a "$" is present.
@@ -314,23 +314,23 @@ Partial Public Class Form1
                 ' Only a buffer that starts with "M" and ends with "~" is parsed. A partial frame
                 ' stays in Echo and waits for the next read.
                 If Echo.StartsWith("M") And Echo.EndsWith("~") Then
-                    Dim statusFlag As String = Echo
+                    Dim frame As String = Echo
                     ' Echo is cleared before parsing, so the next read starts a new frame even if
                     ' parsing below throws.
                     Echo = String.Empty
-                    Dim zweigstelle As String = ""
+                    Dim field As String = ""
                     ' Frames look like "M@" plus a three-digit status code and fixed-width fields,
                     ' ending in "~". The code at index 2 picks the layout, and codes not listed
                     ' here are dropped.
-                    Select Case CShort(Trim(statusFlag.Substring(2, 3)))
+                    Select Case CShort(Trim(frame.Substring(2, 3)))
                         Case 1
 
                         Case 250
-                            zweigstelle = Trim(statusFlag.Substring(5, 5))
-                            SetText_Ri(zweigstelle)
-                            zweigstelle = Trim(statusFlag.Substring(10, 5))
+                            field = Trim(frame.Substring(5, 5))
+                            SetText_Ri(field)
+                            field = Trim(frame.Substring(10, 5))
                             ' The field is in thousandths, so 3700 shows as 3.7 V.
-                            SetText_StartU(Int(zweigstelle) / 1000)
+                            SetText_StartU(Int(field) / 1000)
 
                         Case 8
                             'Status: 1 Messwert = M@008U U U U S S S S S I I I I I K K K K K A A A A A D D D D D~
@@ -340,42 +340,42 @@ Partial Public Class Form1
                             ' they start at 5, 11, 17, 23, 29 and 35. A status-8 frame must be at
                             ' least 40 characters long, or Substring throws
                             ' ArgumentOutOfRangeException.
-                            Dim currVal As Integer = Trim(statusFlag.Substring(11, 5)),
-                            currAmper As Double = currVal / 1000
-                            Dim currVolt As Integer = Trim(statusFlag.Substring(5, 5)),
-                                currwatts As Integer = Trim(statusFlag.Substring(23, 5)),
-                                currVoltVal As Double = currVolt / 1000
+                            Dim voltVal As Integer = Trim(frame.Substring(11, 5)),
+                            currVolt As Double = voltVal / 1000
+                            Dim ampVal As Integer = Trim(frame.Substring(5, 5)),
+                                currMah As Integer = Trim(frame.Substring(23, 5)),
+                                currAmper As Double = ampVal / 1000
 
-                            Dim testSek As Long = Trim(statusFlag.Substring(17, 5))
+                            Dim testSek As Long = Trim(frame.Substring(17, 5))
                             curSekunde = testSek
-                            Set_SeriesPoints(currAmper, currVoltVal, testSek) ' Zeitverlauf kommt von CONTROLER
-                            SetText_IstSpannung(currVal)
-                            SetText_IstStrom(currVolt)
-                            SetText_IstKapazität(currwatts)
+                            Set_SeriesPoints(currVolt, currAmper, testSek) ' Zeitverlauf kommt von CONTROLER
+                            SetText_IstSpannung(voltVal)
+                            SetText_IstStrom(ampVal)
+                            SetText_IstKapazität(currMah)
 
-                            Dim debStrSave As String = Replace(statusFlag, "M@008", "")
+                            Dim debStrSave As String = Replace(frame, "M@008", "")
                             debStrSave = Replace(debStrSave, " ", "")
                             debStrSave = Replace(debStrSave, "~", "")
 
                             myAL.Add(debStrSave)
-                            sumVolt = sumVolt + currAmper
+                            sumVolt = sumVolt + currVolt
                             ' intCount is raised before this line, so the divisor is at least 1.
                             avgVolt = sumVolt / (intCount)
                             ' Each frame adds its watts once, and SetText_IstWattStunde divides
                             ' the sum by 3600, so each frame counts as one second. Example: 2 A at
                             ' 3.7 V is 7.4 W, and 3600 such frames give 7.4 Wh.
-                            Dim watts = (currAmper * currVoltVal)
+                            Dim watts = (currVolt * currAmper)
 
                             SetText_Power(watts)
                             SumWattSec = SumWattSec + watts
                             SetText_IstWattStunde(SumWattSec)
 
-                            zweigstelle = Trim(statusFlag.Substring(29, 5))
-                            SetText_AkkuTemp(zweigstelle) 'Akkutemp
-                            zweigstelle = Trim(statusFlag.Substring(35, 5))
+                            field = Trim(frame.Substring(29, 5))
+                            SetText_AkkuTemp(field) 'Akkutemp
+                            field = Trim(frame.Substring(35, 5))
                             ' The field has 273 subtracted before it is shown in °C, so 298 shows
                             ' as 25 °C.
-                            SetText_DeviceTemp(Int(zweigstelle) - 273) 'Devicetemp
+                            SetText_DeviceTemp(Int(field) - 273) 'Devicetemp
                     End Select
                 End If
             End If
@@ -596,23 +596,23 @@ Partial Public Class Form1
             ' kapPro is the whole-number percent last stored by SetText_IstKapazität. A value
             ' below 0 matches no case and leaves the text and banner as they were.
             Dim kapPro As Integer = lblKapazitätProzent.Tag,
-                iConnectedItem As Short = 0
+                iIconIndex As Short = 0
 
             ' Up to 50 % is rated 3, 51 to 75 % is rated 2, and 76 % or more is rated 1. The icon
             ' index runs the other way.
             Select Case kapPro
                 Case 0 To 50
-                    iConnectedItem = 0
+                    iIconIndex = 0
                     PanelBanner.Tag = "Unlike_icon_96__3"
                     lblResultText.Text = result3
                     lblResultText.Tag = 3
                 Case 51 To 75
-                    iConnectedItem = 1
+                    iIconIndex = 1
                     PanelBanner.Tag = "Unlike_icon_96__2"
                     lblResultText.Text = result2
                     lblResultText.Tag = 2
                 Case 76 To Int32.MaxValue
-                    iConnectedItem = 2
+                    iIconIndex = 2
                     PanelBanner.Tag = "Like_icon__96__1"
                     lblResultText.Text = result1
                     lblResultText.Tag = 1
@@ -623,7 +623,7 @@ Partial Public Class Form1
             lblVoltageValue.Visible = True
             lblVoltageValue.ImageList = ImageList2
             lblVoltageValue.Text = ""
-            lblVoltageValue.ImageIndex = iConnectedItem
+            lblVoltageValue.ImageIndex = iIconIndex
             lblVoltageCaption.Text = string7
         End If
     End Sub

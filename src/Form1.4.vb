@@ -18,7 +18,7 @@ Partial Public Class Form1
             'Send the message to the serialport
             SerialPort1.Write("M@99900000~")
             ' True only means the port opened and the probe was written. Whether a device is
-            ' present is decided by the reply in myComPort_DataReceived.
+            ' present is decided by the reply in SerialPort1_DataReceived.
             Return True
         Catch ex As Exception
             Return False
@@ -61,7 +61,7 @@ Partial Public Class Form1
             End If
         End If
     End Sub
-    Private Sub myComPort_DataReceived(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
+    Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
 
         ' Read errors, such as the port having been closed by the timer in the meantime, are
         ' swallowed and leave the flag unchanged.

@@ -5,7 +5,7 @@ Partial Public Class Form1
 
 #Region "RadioButton"
 
-    Private Sub RadioButton1_CheckedChanged_1(ByVal sender As Object) Handles RadioButton1.CheckedChanged
+    Private Sub RadioButton1_CheckedChanged(ByVal sender As Object) Handles RadioButton1.CheckedChanged
         Load_Spannungen()
         Me.FlatGroupBox1.Visible = RadioButton1.Checked
 
@@ -90,12 +90,12 @@ Partial Public Class Form1
         On Error Resume Next
 
 
-        Dim year As String
-        year = SerialPort36.ReadExisting().ToString
-        Echo += year
+        Dim chunk As String
+        chunk = SerialPort36.ReadExisting().ToString
+        Echo += chunk
 
         'Abbruch
-        If year.IndexOf("F") > -1 Then
+        If chunk.IndexOf("F") > -1 Then
             blnMess = False
             SetText_IstStrom(0)
             SerialPort36.Close()
@@ -145,12 +145,12 @@ Partial Public Class Form1
 
                                 Set_SeriesPoints(fSp, Int(CDbl(st)) / 1000, curSekunde)
 
-                                Dim pxx As Double = fSp * (Int(CDbl(st)) / 1000)
-                                SetText_Power(pxx)
+                                Dim watts As Double = fSp * (Int(CDbl(st)) / 1000)
+                                SetText_Power(watts)
 
                                 ' SumWattSec is a Long, so each power value is rounded to whole
                                 ' watts before adding; 3.7 V at 1.5 A adds 6, not 5.55.
-                                SumWattSec = SumWattSec + pxx
+                                SumWattSec = SumWattSec + watts
 
                                 SetText_IstWattStunde(SumWattSec)
 

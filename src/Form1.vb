@@ -145,7 +145,7 @@ Partial Public Class Form1
     ''' The form and PanelTop share this handler, and e is relative to whichever control raised it,
     ''' so the screen position from MousePosition is used instead.
     ''' </summary>
-    Private Sub Form2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove, PanelTop.MouseMove
+    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove, PanelTop.MouseMove
         If drag = True Then
             ' The window keeps the same point under the cursor. For example, a press at screen X
             ' 500 with Left 300 gives an offset of 200. Moving the cursor to X 520 then sets Left
@@ -159,14 +159,14 @@ Partial Public Class Form1
     ''' Only presses on the form background or PanelTop start a drag. Presses on child controls do
     ''' not reach these handlers.
     ''' </summary>
-    Private Sub Form2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, PanelTop.MouseDown
+    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, PanelTop.MouseDown
 
         drag = True
         mousex = Form1.MousePosition.X - Me.Left
         mousey = Form1.MousePosition.Y - Me.Top
     End Sub
 
-    Private Sub Form2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp, PanelTop.MouseUp
+    Private Sub Form1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp, PanelTop.MouseUp
         ' Releasing the button ends the drag, and after that MouseMove no longer moves the window.
         drag = False
     End Sub

@@ -67,19 +67,19 @@ Public Class frmSteps
         ' The new-row placeholder is included; its empty cells fail IsNumeric and are skipped.
         Dim iRowCount As Int16 = DataGridView1.RowCount - 1
         Dim sSekunden As String
+        Dim sStrom As String
         Dim smAh As String
-        Dim sCutOff As String
         AnzRow = 0
         For AnzRow = 0 To iRowCount
 
             ' Concatenating with "" turns DBNull into empty text before IsNumeric sees it.
             sSekunden = "" & DataGridView1.Rows(AnzRow).Cells(2).Value
-            smAh = "" & DataGridView1.Rows(AnzRow).Cells(3).Value
-            sCutOff = "" & DataGridView1.Rows(AnzRow).Cells(4).Value
-            If IsNumeric(sSekunden) And IsNumeric(smAh) And IsNumeric(sCutOff) Then
+            sStrom = "" & DataGridView1.Rows(AnzRow).Cells(3).Value
+            smAh = "" & DataGridView1.Rows(AnzRow).Cells(4).Value
+            If IsNumeric(sSekunden) And IsNumeric(sStrom) And IsNumeric(smAh) Then
                 iSekunden = iSekunden + Int(sSekunden)
-                imAh = imAh + CDbl(sCutOff)
-                DrawLine(sSekunden, smAh)
+                imAh = imAh + CDbl(smAh)
+                DrawLine(sSekunden, sStrom)
             End If
         Next
         lblCalculateTime.Tag = iSekunden
@@ -98,7 +98,7 @@ Public Class frmSteps
     Private Sub DataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         Dim iRowCount As Int64 = e.RowIndex
         Dim currentRowIx As Integer = DataGridView1.CurrentCellAddress.Y
-        Dim sStufe As Object = "" & DataGridView1.Rows(currentRowIx).Cells(2).Value
+        Dim sSekunden As Object = "" & DataGridView1.Rows(currentRowIx).Cells(2).Value
         Dim sStrom As Object = "" & DataGridView1.Rows(currentRowIx).Cells(3).Value
         Dim sCutOff As Object = "" & DataGridView1.Rows(currentRowIx).Cells(5).Value
         ' Stufe is the zero-based row index.
@@ -108,10 +108,10 @@ Public Class frmSteps
             sCutOff = FormatNumber(lblAbschaltU.Tag, 1)
             DataGridView1.Rows(currentRowIx).Cells(5).Value = sCutOff
         End If
-        If IsNumeric(sStufe) And IsNumeric(sStrom) Then
+        If IsNumeric(sSekunden) And IsNumeric(sStrom) Then
             ' A step longer than one second above iMaxDischargeCurrent, e.g. 40000 mA = 40 A, is set
             ' to one second and its current cleared; up to iMaxPeak is allowed for one second.
-            If (Int(sStrom) / 1000 > iMaxDischargeCurrent) And (Int(sStufe) > 1) Then
+            If (Int(sStrom) / 1000 > iMaxDischargeCurrent) And (Int(sSekunden) > 1) Then
                 MsgBox("Sie können den Peakstrom in Höhe von " & iMaxPeak & "A für maximal eine Sekunde angeben!", MsgBoxStyle.Exclamation)
                 DataGridView1.Rows(currentRowIx).Cells(3).Value = DBNull.Value
                 DataGridView1.Rows(currentRowIx).Cells(2).Value = "1"
@@ -120,14 +120,14 @@ Public Class frmSteps
                 DataGridView1.Rows(currentRowIx).Cells(3).Value = DBNull.Value
             Else
                 ' Too long a step exits before mAh and totals are updated.
-                If Int(sStufe) > 99999 Then
+                If Int(sSekunden) > 99999 Then
                     MsgBox("Die maximale Stufenlänge beträgt 99999 Sekunden!", MsgBoxStyle.Exclamation)
                     DataGridView1.Rows(currentRowIx).Cells(2).Value = DBNull.Value
                     Exit Sub
                 End If
                 ' mAh = mA / 3600 * s, e.g. 2000 mA for 1800 s gives 1000 mAh.
-                DataGridView1.Rows(currentRowIx).Cells(4).Value = (sStrom / 3600) * sStufe
-                DrawLine(sStufe, sStrom)
+                DataGridView1.Rows(currentRowIx).Cells(4).Value = (sStrom / 3600) * sSekunden
+                DrawLine(sSekunden, sStrom)
                 Berechne_GesamtWerte()
             End If
         End If
