@@ -133,7 +133,7 @@ Partial Public Class Form1
 
     Catch ex As Exception
       ' A missing console or a failed start is shown to the user, not rethrown.
-      MsgBox("Error" & vbNewLine & ex.Message.ToString, vbExclamation)
+      MsgBox("Error" & vbNewLine & ex.Message, vbExclamation)
 
     End Try
 
@@ -318,8 +318,7 @@ Partial Public Class Form1
   Private Function Get_StartVoltage() As Double
     ' Start voltage is the first measured point. Enumerable.First throws if the series has no
     ' points yet.
-    Dim x As Double = Series1.Points.First.YValues(0)
-    Return x
+    Return Series1.Points.First.YValues(0)
 
   End Function
 

@@ -12,7 +12,7 @@ Partial Public Class Form1
         If RadioButton1.Checked = True Then
             If blnMess = False Then
                 If txtNennC.Text <> "" Then
-                    '½messung starten
+                    'Messung starten
                     'Initialisiere Werte
                     Reset_Values()
 
@@ -56,7 +56,7 @@ Partial Public Class Form1
                             TrackBar1.Maximum = iMaxDischargeCurrent * 1000
                             TrackBar1.Minimum = 0
                             TrackBar1.Value = dblBuild * 1000
-                            TrackBar1.TickFrequency = Int(iMaxDischargeCurrent)
+                            TrackBar1.TickFrequency = iMaxDischargeCurrent
                             TrackBar1.Refresh()
 
                             ' The track bar works in thousandths of an ampere, so 1.5 A entered
@@ -226,11 +226,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Start_AD60_Messung()
-        Dim intBuild As String = dischargeCurrent,
-            value = FormatNumber(txtAbschaltU.Text, 2),
-            strSend As String
+        Dim value As String = FormatNumber(txtAbschaltU.Text, 2)
 
-        intBuild = intBuild.PadLeft(5, "0"c)
         ' The cut-off voltage is rounded to two decimals, then sent in thousandths as five digits.
         ' Example: 3.00 becomes "03000".
         value = CDbl(value) * 1000
@@ -281,7 +278,7 @@ Partial Public Class Form1
         Catch ex As Exception
             ' Without the port no measurement runs, so a new start stays possible.
             blnMess = False
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Exclamation)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
@@ -293,7 +290,7 @@ Partial Public Class Form1
         If blnMess Then
             ' DataReceived fires on a thread-pool thread and may deliver part of a frame, so text
             ' builds up in Echo until a whole frame or a "$" is present.
-            Echo &= SerialPort2.ReadExisting().ToString
+            Echo &= SerialPort2.ReadExisting()
             ' A "$" anywhere in the buffer ends the measurement, and any half-read frame in Echo
             ' is thrown away with it.
             If Echo.IndexOf("$") > -1 Then

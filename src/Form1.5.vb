@@ -76,7 +76,7 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Exclamation)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
 
@@ -91,7 +91,7 @@ Partial Public Class Form1
 
 
         Dim chunk As String
-        chunk = SerialPort36.ReadExisting().ToString
+        chunk = SerialPort36.ReadExisting()
         Echo += chunk
 
         'Abbruch

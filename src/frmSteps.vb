@@ -69,7 +69,6 @@ Public Class frmSteps
         Dim sSekunden As String
         Dim sStrom As String
         Dim smAh As String
-        AnzRow = 0
         For AnzRow = 0 To iRowCount
 
             ' Concatenating with "" turns DBNull into empty text before IsNumeric sees it.
@@ -96,7 +95,6 @@ Public Class frmSteps
         Next
     End Sub
     Private Sub DataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
-        Dim iRowCount As Int64 = e.RowIndex
         Dim currentRowIx As Integer = DataGridView1.CurrentCellAddress.Y
         Dim sSekunden As Object = "" & DataGridView1.Rows(currentRowIx).Cells(2).Value
         Dim sStrom As Object = "" & DataGridView1.Rows(currentRowIx).Cells(3).Value
@@ -205,7 +203,7 @@ Public Class frmSteps
                 ' The file's first table becomes gTable, so edits to it are what Save writes.
                 gTable = DataSet1.Tables(0)
             Catch ex As Exception
-                MsgBox(ex.Message.ToString, MsgBoxStyle.Exclamation)
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                 Exit Sub
             End Try
             bSource.DataSource = gTable
