@@ -1,6 +1,7 @@
 ''' <summary>
-''' Port scan, measurements, abort and rating (Form1.3.vb, Form1.4.vb, Form1.5.vb), against the
-''' device stand-in on a socat cable named COM3 in the program's folder.
+''' Port scan, measurements, abort and rating (Form1.Measurement.vb, Form1.ScanChartPrint.vb,
+''' Form1.A36AndToolbar.vb), against the device stand-in on a socat cable named COM3 in the
+''' program's folder.
 ''' </summary>
 Public Class SerialTests
 
