@@ -86,7 +86,7 @@ Partial Public Class Form1
     ''' Runs on the serial port's receive thread, not the UI thread; Echo collects chunks until a
     ''' full record is present.
     ''' </summary>
-    Private Sub SerialPortRead36_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort36.DataReceived
+    Private Sub SerialPort36_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort36.DataReceived
         On Error Resume Next
 
 

@@ -176,12 +176,12 @@ Partial Public Class Form1
           End If
         End If
 
-        Dim iEnergieProzent As Double
+        Dim dNennWh As Double
         ' Energy in Wh is the voltage times the capacity in Ah. Example: 12.0 V and 2000 mAh give
         ' 24. The raw box text is read here, not cNennC, so an empty box or the "< ? >" voltage
         ' throws and ends in the Catch.
-        iEnergieProzent = CDbl(cboNennU.Text) * (Int(txtNennC.Text) / 1000)
-        lblEnergieProzent.Tag = iEnergieProzent
+        dNennWh = CDbl(cboNennU.Text) * (Int(txtNennC.Text) / 1000)
+        lblEnergieProzent.Tag = dNennWh
 
       Else
         rdb05C.Checked = True

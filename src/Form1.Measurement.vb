@@ -343,9 +343,9 @@ Partial Public Class Form1
                                 currMah As Integer = Trim(frame.Substring(23, 5)),
                                 currAmper As Double = ampVal / 1000
 
-                            Dim testSek As Long = Trim(frame.Substring(17, 5))
-                            curSekunde = testSek
-                            Set_SeriesPoints(currVolt, currAmper, testSek) ' Zeitverlauf kommt von CONTROLER
+                            Dim frameSek As Long = Trim(frame.Substring(17, 5))
+                            curSekunde = frameSek
+                            Set_SeriesPoints(currVolt, currAmper, frameSek) ' Zeitverlauf kommt von CONTROLER
                             SetText_IstSpannung(voltVal)
                             SetText_IstStrom(ampVal)
                             SetText_IstKapazität(currMah)

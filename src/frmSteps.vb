@@ -78,7 +78,7 @@ Public Class frmSteps
             If IsNumeric(sSekunden) And IsNumeric(sStrom) And IsNumeric(smAh) Then
                 iSekunden = iSekunden + Int(sSekunden)
                 imAh = imAh + CDbl(smAh)
-                DrawLine(sSekunden, sStrom)
+                Addiere_Kapazität(sSekunden, sStrom)
             End If
         Next
         lblCalculateTime.Tag = iSekunden
@@ -89,7 +89,7 @@ Public Class frmSteps
     ''' <summary>
     ''' messGesKap is an Integer, so each per-second addition is rounded to a whole number.
     ''' </summary>
-    Private Sub DrawLine(ByVal sekunden As Integer, ByVal mA As Integer)
+    Private Sub Addiere_Kapazität(ByVal sekunden As Integer, ByVal mA As Integer)
         For i = 1 To sekunden
             messGesKap = messGesKap + (mA / 3600)
         Next
@@ -125,7 +125,7 @@ Public Class frmSteps
                 End If
                 ' mAh = mA / 3600 * s, e.g. 2000 mA for 1800 s gives 1000 mAh.
                 DataGridView1.Rows(currentRowIx).Cells(4).Value = (sStrom / 3600) * sSekunden
-                DrawLine(sSekunden, sStrom)
+                Addiere_Kapazität(sSekunden, sStrom)
                 Berechne_GesamtWerte()
             End If
         End If
