@@ -1,4 +1,7 @@
-''' <summary>Start, window, language, battery setup and device type (Form1.vb, Form1.BatteryAndLanguage.vb, Form1.A36AndToolbar.vb).</summary>
+''' <summary>
+''' Start, window, language, battery setup and device type (Form1.vb, Form1.BatteryAndLanguage.vb,
+''' Form1.A36AndToolbar.vb).
+''' </summary>
 Public Class MainWindowTests
 
     <Fact>

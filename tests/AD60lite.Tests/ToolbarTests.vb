@@ -1,4 +1,7 @@
-''' <summary>New, save, open, print, the options panel and the debug window (Form1.ScanChartPrint.vb, Form1.A36AndToolbar.vb).</summary>
+''' <summary>
+''' New, save, open, print, the options panel and the debug window (Form1.ScanChartPrint.vb,
+''' Form1.A36AndToolbar.vb).
+''' </summary>
 Public Class ToolbarTests
 
     ''' <summary>A short A36 measurement from the device stand-in, run to its end and rated.</summary>
